@@ -118,8 +118,8 @@ Public Class Form1
 
     Private Sub btnCreateCht_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCreateCht.Click
         If CurrentSection <> "" Then
-            SaveFileDialog1.ShowDialog()
-            Dim FileName As String = SaveFileDialog1.FileName
+            ' The dialog keeps the last file name, so it is taken only when the user chose Save.
+            Dim FileName As String = If(SaveFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK, SaveFileDialog1.FileName, "")
             If FileName <> "" Then
                 ' Passing False overwrites any existing file instead of appending to it.
                 Dim writer As New StreamWriter(FileName, False)

@@ -217,6 +217,10 @@ Public Class JobTests
             Click(Main, "btnCreateCht", Sub(Dialog) Type(Of ComboBox)(Dialog, Cht))
             Assert.Equal({"gameshark_v3 Infinite HP", "12345678 00000001", "12345679 00000002", "",
                           "PAR_v1 Max Money", "12345680 000003E7", ""}, File.ReadAllLines(Cht))
+            ' The dialog keeps the last file name; cancelling it must not write that file again.
+            File.Delete(Cht)
+            Click(Main, "btnCreateCht", Sub(Dialog) Dialog.Close())
+            Assert.False(File.Exists(Cht))
         End Sub)
     End Sub
 
