@@ -22,8 +22,8 @@ Public Class Form1
     Private Sub UpdateCheatList()
         lbCheats.Items.Clear()
         For i As Integer = 0 To Database.Roots(0).GetTable(CurrentSection).Entries.Count - 1
-            ' Entry names may hold Chr(1), which is shown as a space here. The listed text is
-            ' later read back as CurrentCheatSelection and used as the lookup key.
+            ' Entry names may hold Chr(1), which is shown as a space here, so the lookup key
+            ' CurrentCheatSelection is read from the entry at the chosen index, not the listed text.
             lbCheats.Items.Add(Database.Roots(0).GetTable(CurrentSection).Entries(i).Name.Replace(Chr(1), " "))
         Next
     End Sub
@@ -56,6 +56,8 @@ Public Class Form1
         If lbGames.SelectedIndex > -1 Then
             ' The game's display text doubles as its table key for every later GetTable call.
             CurrentSection = lbGames.SelectedItem.ToString
+            ' A cheat chosen in the previous game must not be looked up in this one.
+            CurrentCheatSelection = ""
             UpdateCheatList()
         End If
     End Sub
@@ -88,7 +90,7 @@ Public Class Form1
 
     Private Sub lbCheats_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbCheats.SelectedIndexChanged
         If lbCheats.SelectedIndex > -1 Then
-            CurrentCheatSelection = lbCheats.SelectedItem.ToString
+            CurrentCheatSelection = Database.Roots(0).GetTable(CurrentSection).Entries(lbCheats.SelectedIndex).Name
         End If
     End Sub
 

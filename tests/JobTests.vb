@@ -187,6 +187,20 @@ Public Class JobTests
             Cheats(Main).SelectedIndex = 0
             Click(Main, "button1")
             Assert.Equal("B", Listed(Cheats(Main)))
+            ' A name holding Chr(1) is listed with a space but deleted under its own name.
+            AddCheat(Main, "Max" & Chr(1) & "Money", "PAR_v1", "3")
+            Cheats(Main).SelectedIndex = 1
+            Click(Main, "button1")
+            Assert.Equal("B", Listed(Cheats(Main)))
+            ' A cheat chosen before another game is chosen is not deleted from that game.
+            AddGame(Main, "Other")
+            Games(Main).SelectedIndex = 1
+            AddCheat(Main, "B", "PAR_v1", "2")
+            Games(Main).SelectedIndex = 0
+            Cheats(Main).SelectedIndex = 0
+            Games(Main).SelectedIndex = 1
+            Assert.Equal("No Cheat selected.", Message(Main, "button1"))
+            Assert.Equal("B", Listed(Cheats(Main)))
         End Sub)
     End Sub
 
