@@ -46,7 +46,9 @@ Public Class Form1
     End Sub
 
     Private Sub btnAddGame_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddGame.Click
-        Database.Roots(0).AddTable(InputBox("Game Name:"))
+        ' InputBox gives "" when cancelled, and a game named "" could never be chosen again.
+        Dim GameName As String = InputBox("Game Name:")
+        If GameName <> "" Then Database.Roots(0).AddTable(GameName)
         UpdateGameList()
     End Sub
 

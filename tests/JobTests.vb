@@ -105,6 +105,7 @@ Public Class JobTests
     Public Sub AddGameListsIt()
         Start(Sub(Main)
             AddGame(Main, "Metroid Fusion")
+            Click(Main, "btnAddGame", Sub(Box) Box.Close())
             Assert.Equal("Metroid Fusion", Listed(Games(Main)))
         End Sub)
     End Sub
