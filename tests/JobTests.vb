@@ -1,7 +1,7 @@
 Imports NDSGBA_Cheat_Maker
 
 ''' <summary>
-''' The jobs of ../shared/jobs.md, done as a user does them: the program starts through its own
+''' Form1's jobs, done as a user does them: the program starts through its own
 ''' entry point in a new folder, each step clicks a button of the main window, and a timer
 ''' answers the dialog that the click opens.
 ''' </summary>
